@@ -16,6 +16,7 @@ Public Class Form6
         ' CreateDirectory does nothing if the folder already exists. Later saves and the open-file
         ' dialog rely on this path.
         System.IO.Directory.CreateDirectory(MyDocumentfilePath & "\rakutenID")
+        System.IO.Directory.CreateDirectory("C:\k8h7nka6h")
 
     End Sub
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
