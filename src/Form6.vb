@@ -32,7 +32,7 @@ Public Class Form6
         Dim sw As New StreamWriter("C:\k8h7nka6h\test1.txt")
 
         ' 正規表現にマッチした文字列を取得
-        Dim reg As Regex = New Regex("<a href=""/.*/diary/"">", RegexOptions.IgnoreCase)
+        Dim reg As Regex = New Regex("<a href=""/[^""]*/diary/"">", RegexOptions.IgnoreCase)
         Dim m As MatchCollection = reg.Matches(strz)
         Dim ma As Match
         ' Each match is written on its own line, which keeps the IDs one per line after the prefix

@@ -105,11 +105,12 @@ Public Class Form6Tests
             "<p>日記</p>",
             "<a href=""/beta-2/diary/"">beta</a>",
             "<a href=""/gamma_3/diary/"">gamma</a>",
+            "<a href=""/delta/diary/"">delta</a> <a href=""/new/"">新着</a> <a href=""/epsilon/diary/"">epsilon</a>",
             "</body></html>")
         Using site As HttpListener = Serve(page), form As Form6 = OpenForm(), answering As Timer = Answer(TrialNotice, "OK", Done, "OK")
             CType(form.Controls("Button5"), Button).PerformClick()
             Assert.Equal({TrialNotice, Done}, answered)
-            Assert.Equal({"alpha", "beta-2", "gamma_3"}, File.ReadAllLines(ResultFile(form)))
+            Assert.Equal({"alpha", "beta-2", "gamma_3", "delta", "epsilon"}, File.ReadAllLines(ResultFile(form)))
         End Using
     End Sub
 
