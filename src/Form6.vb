@@ -20,7 +20,7 @@ Public Class Form6
 
     End Sub
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        On Error Resume Next
+        On Error GoTo 0
 
         'ファイルを読み込む
         Dim sr As New System.IO.StreamReader("C:\k8h7nka6h\VBTest.txt", System.Text.Encoding.GetEncoding(65001))
@@ -54,7 +54,7 @@ Public Class Form6
     End Sub
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        On Error Resume Next
+        On Error GoTo 0
 
         'ファイルを読み込む
         Dim sr As New System.IO.StreamReader("C:\k8h7nka6h\test1.txt", System.Text.Encoding.GetEncoding(65001))
@@ -124,9 +124,9 @@ Public Class Form6
     End Sub
 
     Private Sub Button24_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button24.Click
-        ' Under On Error Resume Next, a failed download or file step does not end the run. The
-        ' next statement runs, and an empty or stale file may result.
-        On Error Resume Next
+        ' A failed download or file step ends the run at 失敗, which reports it, keeps the last
+        ' result and deletes the scratch files.
+        On Error GoTo 失敗
 
         初期設定_Click(Nothing, Nothing)
         Dim i1 As Long
@@ -204,6 +204,13 @@ Public Class Form6
         System.IO.File.Delete("C:\k8h7nka6h\test.txt")
         System.IO.File.Delete("C:\k8h7nka6h\test1.txt")
         終了設定_Click(Nothing, Nothing)
+        Exit Sub
+失敗:
+        MsgBox(Err.Description, MsgBoxStyle.Critical, " 失敗")
+        ProgressBar1.Value = 0
+        System.IO.File.Delete("C:\k8h7nka6h\VBTest.txt")
+        System.IO.File.Delete("C:\k8h7nka6h\test.txt")
+        System.IO.File.Delete("C:\k8h7nka6h\test1.txt")
 
 
     End Sub

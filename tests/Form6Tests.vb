@@ -115,12 +115,13 @@ Public Class Form6Tests
     End Sub
 
     <Fact>
-    Public Sub ExtractionWithNoSiteEndsWithAnEmptyResult()
+    Public Sub ExtractionWithNoSiteReportsTheFailureAndKeepsTheLastResult()
         WebRequest.DefaultWebProxy = New WebProxy("127.0.0.1", FreePort())
-        Using form As Form6 = OpenForm(), answering As Timer = Answer(TrialNotice, "OK", Done, "OK")
+        Using form As Form6 = OpenForm(), answering As Timer = Answer(TrialNotice, "OK", Done, "OK", " 失敗", "OK")
+            File.WriteAllText(ResultFile(form), "alpha")
             CType(form.Controls("Button24"), Button).PerformClick()
-            Assert.Equal({TrialNotice, Done}, answered)
-            Assert.Equal("", File.ReadAllText(ResultFile(form)))
+            Assert.Equal({TrialNotice, " 失敗"}, answered)
+            Assert.Equal("alpha", File.ReadAllText(ResultFile(form)))
             Assert.Equal(0, CType(form.Controls("ProgressBar1"), ProgressBar).Value)
         End Using
     End Sub
