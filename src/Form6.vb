@@ -35,6 +35,7 @@ Public Class Form6
         Dim reg As Regex = New Regex("<a href=""/[^""]*/diary/"">", RegexOptions.IgnoreCase)
         Dim m As MatchCollection = reg.Matches(strz)
         Dim ma As Match
+        Dim stdout As TextWriter = Console.Out
         ' Each match is written on its own line, which keeps the IDs one per line after the prefix
         ' and suffix are removed.
         For Each ma In m
@@ -50,6 +51,7 @@ Public Class Form6
             Console.WriteLine(str222)
         Next
         sw.Close()
+        Console.SetOut(stdout)
 
     End Sub
 
