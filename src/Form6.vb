@@ -6,7 +6,6 @@ Imports System.Net
 Public Class Form6
     Public MyDocumentfilePath As String
     Public stoping As String = ""
-    Private str222 As String
     Sub Form6_Load1(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         ' Under On Error Resume Next, if this fails MyDocumentfilePath may stay Nothing. Later
         ' paths then begin with "\rakutenID".
@@ -40,15 +39,13 @@ Public Class Form6
         ' and suffix are removed.
         For Each ma In m
             sw.AutoFlush = True
-            Dim sw444 As StreamWriter = sw
             Dim writer As System.IO.TextWriter = _
-              TextWriter.Synchronized(sw444)
+              TextWriter.Synchronized(sw)
             ' Console.SetOut redirects the whole process's console output to test1.txt, so each
             ' Console.WriteLine below writes one matched anchor per line into that file.
             Console.SetOut(writer)
-            str222 = ma.Value
 
-            Console.WriteLine(str222)
+            Console.WriteLine(ma.Value)
         Next
         sw.Close()
         Console.SetOut(stdout)
