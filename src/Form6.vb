@@ -6,7 +6,7 @@ Imports System.Net
 Public Class Form6
     Public MyDocumentfilePath As String
     Public stoping As String = ""
-    Sub Form6_Load1(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Sub Form6_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         ' Under On Error Resume Next, if this fails MyDocumentfilePath may stay Nothing. Later
         ' paths then begin with "\rakutenID".
         On Error Resume Next
@@ -61,13 +61,13 @@ Public Class Form6
         Dim strz = sr.ReadToEnd
         sr.Close()
         ' Replace( <a href="/の箇所を削除)
-        Dim strz222 As String = System.Text.RegularExpressions.Regex.Replace(strz, "<a href=""/", "")
+        Dim replaced As String = System.Text.RegularExpressions.Regex.Replace(strz, "<a href=""/", "")
 
         Dim fn As String = "C:\k8h7nka6h\test.txt"
         Dim enc As System.Text.Encoding = _
             System.Text.Encoding.GetEncoding(65001)
         Dim sw As New System.IO.StreamWriter(fn, False, enc)
-        sw.Write(strz222)
+        sw.Write(replaced)
         sw.Close()
     End Sub
 
@@ -81,13 +81,13 @@ Public Class Form6
         Dim strz = sr.ReadToEnd
         sr.Close()
         ' Replace( /diary/">の箇所を削除)
-        Dim strz222 As String = System.Text.RegularExpressions.Regex.Replace(strz, "/diary/"">", "")
+        Dim replaced As String = System.Text.RegularExpressions.Regex.Replace(strz, "/diary/"">", "")
 
         Dim fn As String = "C:\k8h7nka6h\testend.txt"
         Dim enc As System.Text.Encoding = _
             System.Text.Encoding.GetEncoding(65001)
         Dim sw As New System.IO.StreamWriter(fn, False, enc)
-        sw.Write(strz222)
+        sw.Write(replaced)
         sw.Close()
 
     End Sub
@@ -136,7 +136,7 @@ Public Class Form6
         For i1 = 0 To max 'い１が０からマックスまでの間
             ' Encoding is set to UTF-8 (code page 65001), matching the encoding used by the
             ' writers below.
-            Dim url2 As String = "http://plaza.rakuten.co.jp/new/?Paging=" & i1
+            Dim url As String = "http://plaza.rakuten.co.jp/new/?Paging=" & i1
 
             ' Webクライアントの作成（http(s)以外から取得する場合はここも工夫すればOK）
             Dim webClient As New WebClient()
@@ -145,7 +145,7 @@ Public Class Form6
             webClient.Encoding = System.Text.Encoding.GetEncoding(65001)
 
             ' ダウンロードを実行
-            Dim zaBox As String = webClient.DownloadString(url2)
+            Dim html As String = webClient.DownloadString(url)
 
             ' Webクライアントの破棄
             webClient.Dispose()
@@ -168,7 +168,7 @@ Public Class Form6
             ' The file is opened in append mode. Text left from an earlier run that did not reach
             ' the deletes below is included in this run's extraction.
             Dim sw As New System.IO.StreamWriter(fn, True, enc)
-            sw.Write(zaBox)
+            sw.Write(html)
             sw.Close()
             'ここに停止button
             If stoping = "停止" Then
@@ -189,7 +189,7 @@ Public Class Form6
         Dim strz = sr.ReadToEnd
         sr.Close()
         ' Replace( /diary/">の箇所を削除)
-        Dim strz222 As String = System.Text.RegularExpressions.Regex.Replace(strz, "/diary/"">", "")
+        Dim replaced As String = System.Text.RegularExpressions.Regex.Replace(strz, "/diary/"">", "")
 
         ' Every genre button reaches this line, so every genre writes the same fixed file name.
         ' Append is False, so each run overwrites the previous result.
@@ -197,7 +197,7 @@ Public Class Form6
         Dim enc2 As System.Text.Encoding = _
             System.Text.Encoding.GetEncoding(65001)
         Dim sw2 As New System.IO.StreamWriter(fn2, False, enc2)
-        sw2.Write(strz222)
+        sw2.Write(replaced)
         sw2.Close()
         System.IO.File.Delete("C:\k8h7nka6h\VBTest.txt")
         System.IO.File.Delete("C:\k8h7nka6h\test.txt")
