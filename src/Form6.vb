@@ -158,7 +158,7 @@ Public Class Form6
             System.Threading.Thread.Sleep(5)
             ' Value must stay within Minimum..Maximum, and Maximum was just set to 100. Each page
             ' index is used directly as the progress value.
-            ProgressBar1.Value = CInt(i1)
+            ProgressBar1.Value = i1
 
             Dim fn As String = "C:\k8h7nka6h\VBTest.txt"
             Dim enc As System.Text.Encoding = _
